@@ -5,11 +5,39 @@
 <Collection("Form1")>
 Public Class FormTests
 
-    Private Shared Function ShowForm() As Form1
+    Private Shared Function ShowForm(Optional ByVal port As Integer = 0) As Form1
         Dim form As New Form1
         form.Show()
         Application.DoEvents()
+        form.ed_IP.Text = "127.0.0.1"
+        form.ed_Port.Text = CStr(port)
         Return form
+    End Function
+
+    ''' <summary>Pumps the form's messages until condition holds, for 20 seconds at most.</summary>
+    Public Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(20)
+        While Not condition()
+            Assert.True(DateTime.Now < deadline, "timed out")
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Local 10:00:00 to 12:00:00 on 15.12.2026 at UTC offset 1: the sample log's data sets of
+    ''' 09:00, 10:00 and 11:00 UTC.
+    ''' </summary>
+    Private Shared Sub EnterRange(ByVal form As Form1)
+        form.ed_day0.Text = "15" : form.ed_month0.Text = "12" : form.ed_year0.Text = "2026"
+        form.ed_hour0.Text = "10" : form.ed_minute0.Text = "0" : form.ed_second0.Text = "0"
+        form.ed_day1.Text = "15" : form.ed_month1.Text = "12" : form.ed_year1.Text = "2026"
+        form.ed_hour1.Text = "12" : form.ed_minute1.Text = "0" : form.ed_second1.Text = "0"
+        form.ed_utcoffset.Text = "1"
+    End Sub
+
+    Private Shared Function Lines(ByVal form As Form1) As List(Of String)
+        Return form.lw_receive.Items.Cast(Of ListViewItem).Select(Function(item) item.Text).ToList()
     End Function
 
     <Fact>
@@ -23,6 +51,50 @@ Public Class FormTests
             Assert.Equal(CStr(Now.Day), form.ed_day1.Text)
             Assert.Equal(CStr(Now.Hour), form.ed_hour1.Text)
             Assert.Equal("Received Data", form.lw_receive.Columns(0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConnectListsTheDataSetsOfTheRangeInLocalTime()
+        Using standIn As New StandIn(""), form As Form1 = ShowForm(standIn.Port)
+            EnterRange(form)
+            form.bt_connect.PerformClick()
+            WaitFor(Function() form.bt_connect.Enabled)
+
+            Dim received As List(Of String) = Lines(form)
+            Assert.Contains("-> receive LoggerCheck", received)
+            Assert.Contains("<- send LoggerDataRequest", received)
+            Assert.Equal({"Time=15.12.2026 10:00:00", "Time=15.12.2026 11:00:00", "Time=15.12.2026 12:00:00"},
+                         received.Where(Function(line) line.StartsWith("Time=")))
+            Assert.Contains("InputState=F", received)
+            Assert.Contains("CounterValue0= 40", received)
+            Assert.Contains("ErrorCounter0= 1", received)
+            Assert.Equal(3, form.ProgressBar1.Maximum)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LockedLoggerShowsAccessDenied()
+        Using standIn As New StandIn("--no-access"), form As Form1 = ShowForm(standIn.Port)
+            EnterRange(form)
+            form.bt_connect.PerformClick()
+            WaitFor(Function() Lines(form).Contains("-> receive LoggerNoAccess"))
+
+            Assert.Equal("Access Denied", form.sb_status.Text)
+            Assert.Contains("LoggerState= 0", Lines(form))
+            WaitFor(Function() form.bt_connect.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyStartDaySendsNoRequest()
+        Using standIn As New StandIn(""), form As Form1 = ShowForm(standIn.Port)
+            EnterRange(form)
+            form.ed_day0.Text = ""
+            form.bt_connect.PerformClick()
+            WaitFor(Function() form.bt_connect.Enabled AndAlso standIn.Printed("connection closed"))
+
+            Assert.False(standIn.Printed("LoggerRequest"))
         End Using
     End Sub
 
