@@ -6,6 +6,7 @@ Public Class Form1
     Private TCP_Client As Socket        ' declared (global) the socket
     Private receiveBuffer(511) As Byte  ' declared (global) input buffer for socket
     Private lastReceive(511) As Byte    ' declared (global) storage area for last received structures
+    Private receiveCount As Integer     ' bytes at the start of receiveBuffer that are not yet handled
     ''' <summary>
     ''' Seconds in the logger structures count from this date.
     ''' </summary>
@@ -45,13 +46,17 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs when BeginConnect completes. It sends the LoggerRequest, and replies are handled by
-    ''' callback_receive.
+    ''' Runs when BeginConnect completes, on the form thread. It sends the LoggerRequest, and
+    ''' replies are handled by callback_receive.
     ''' </summary>
     Private Sub callback_connect(ByVal ar As IAsyncResult)
         ' the socket is successful connected (that means here is the communication)
 
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New AsyncCallback(AddressOf callback_connect), ar)
+                Exit Sub
+            End If
 
             ' end of connecting (finish)
             TCP_Client.EndConnect(ar)
@@ -61,6 +66,7 @@ Public Class Form1
             Me.Invoke(New DelegateSub(AddressOf connectdisable))
 
             ' wait for the first data
+            receiveCount = 0
             TCP_Client.BeginReceive(receiveBuffer, 0, 72, SocketFlags.None, AddressOf callback_receive, TCP_Client)
 
             Try
@@ -74,7 +80,7 @@ Public Class Form1
                 LoggerRequest.StructLength = 20                                         ' set Struct Length
 
 
-                LoggerRequest.StartSecs = DateDiff("s", "1.1.70 00:00:00", ed_day0.Text & "." & ed_month0.Text & "." & ed_year0.Text & " " & ed_hour0.Text & ":" & ed_minute0.Text & ":" & ed_second0.Text) - (Val(ed_utcoffset.Text) * 3600)
+                LoggerRequest.StartSecs = DateDiff("s", "1.1.70 00:00:00", DateTime.Parse(ed_day0.Text & "." & ed_month0.Text & "." & ed_year0.Text & " " & ed_hour0.Text & ":" & ed_minute0.Text & ":" & ed_second0.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
                 Dim start As New DateTime(CType(ed_year0.Text, Integer), CType(ed_month0.Text, Integer), CType(ed_day0.Text, Integer), CType(ed_hour0.Text, Integer), CType(ed_minute0.Text, Integer), CType(ed_second0.Text, Integer))
                 Dim stop2 As New DateTime(CType(ed_year1.Text, Integer), CType(ed_month1.Text, Integer), CType(ed_day1.Text, Integer), CType(ed_hour1.Text, Integer), CType(ed_minute1.Text, Integer), CType(ed_second1.Text, Integer))
 
@@ -87,7 +93,7 @@ Public Class Form1
 
 
                 ' This DateDiff value replaces the StopSecs set above and is the one sent.
-                LoggerRequest.StopSecs = DateDiff("s", "1.1.70 00:00:00", ed_day1.Text & "." & ed_month1.Text & "." & ed_year1.Text & " " & ed_hour1.Text & ":" & ed_minute1.Text & ":" & ed_second1.Text) - (Val(ed_utcoffset.Text) * 3600)
+                LoggerRequest.StopSecs = DateDiff("s", "1.1.70 00:00:00", DateTime.Parse(ed_day1.Text & "." & ed_month1.Text & "." & ed_year1.Text & " " & ed_hour1.Text & ":" & ed_minute1.Text & ":" & ed_second1.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
                 LoggerRequest.StartMSecs = 0                                            ' set start millisecond
                 LoggerRequest.StopMSecs = 0                                             ' set stop  millisecond
 
@@ -109,8 +115,8 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs for each completed receive. It hands the data to evaluateResponse on the form thread,
-    ''' then posts the next receive.
+    ''' Runs for each completed receive, on the form thread. It hands each whole structure to
+    ''' evaluateResponse, then posts the next receive.
     ''' </summary>
     Private Sub callback_receive(ByVal ar As IAsyncResult)
         ' data in the buffer (we handle that data)
@@ -118,19 +124,34 @@ Public Class Form1
         Dim state As Integer = 0
 
         Try
+            If Me.InvokeRequired Then
+                Me.Invoke(New AsyncCallback(AddressOf callback_receive), ar)
+                Exit Sub
+            End If
             If (Not (TCP_Client Is Nothing)) Then
                 If (TCP_Client.Connected) Then
                     ' finishing receiving 
                     state = TCP_Client.EndReceive(ar)
-                    ' receiveBuffer is cleared and reused by the next BeginReceive.
-                    ' evaluateResponse reads only lastReceive.
-                    Array.Copy(receiveBuffer, lastReceive, 511)
-                    Array.Clear(receiveBuffer, 0, 512)
+                    receiveCount += state
+                    ' A read may hold part of a structure or several. Each whole structure, as long
+                    ' as the StructLength in its header (8 bytes at least), is copied to
+                    ' lastReceive, which evaluateResponse reads; the rest moves to the start of
+                    ' receiveBuffer, and the next BeginReceive adds to it.
+                    Dim length As Integer = Math.Max(8, BitConverter.ToUInt16(receiveBuffer, 6))
+                    While receiveCount >= length
+                        Array.Clear(lastReceive, 0, 512)
+                        Array.Copy(receiveBuffer, lastReceive, length)
+                        receiveCount -= length
+                        Array.Copy(receiveBuffer, length, receiveBuffer, 0, receiveCount)
 
-                    Me.Invoke(New DelegateSub(AddressOf evaluateResponse))
+                        Me.Invoke(New DelegateSub(AddressOf evaluateResponse))
+                        length = Math.Max(8, BitConverter.ToUInt16(receiveBuffer, 6))
+                    End While
 
-                    ' begin receiving
-                    TCP_Client.BeginReceive(receiveBuffer, 0, 72, SocketFlags.None, AddressOf callback_receive, TCP_Client)
+                    ' begin receiving, unless the logger has closed the connection
+                    If (state > 0) Then
+                        TCP_Client.BeginReceive(receiveBuffer, receiveCount, 72, SocketFlags.None, AddressOf callback_receive, TCP_Client)
+                    End If
                 End If
             End If
 
@@ -150,15 +171,16 @@ Public Class Form1
 
     Private Sub closeConnection()
         Try
+            ' no timeout once the connection is closed
+            Timer1.Enabled = False
             If (Not (TCP_Client Is Nothing)) Then
                 If (TCP_Client.Connected) Then
                     ' prevent errors on stopping socket
                     TCP_Client.Shutdown(SocketShutdown.Both)
-                    TCP_Client.Close()
-                    ' Cleared only after a connected socket is closed. callback_receive checks for
-                    ' Nothing before touching it.
-                    TCP_Client = Nothing
                 End If
+                TCP_Client.Close()
+                ' callback_receive checks for Nothing before touching it.
+                TCP_Client = Nothing
             End If
 
             sb_status.Text = "no connection"

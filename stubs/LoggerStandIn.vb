@@ -1,12 +1,13 @@
 ' A plain stand-in for the Web-IO logger device, which can't be had here. It is not the device:
 ' it serves the program's exchange on the loopback address from a text file of data sets.
 '
-'   mono LoggerStandIn.exe PORT LOGFILE [--no-access]
+'   mono LoggerStandIn.exe PORT LOGFILE [--no-access] [--split]
 '
 ' LOGFILE holds one data set a line, fields separated by ';': the UTC time as
 ' dd.MM.yyyy HH:mm:ss, milliseconds, input state, output state, alarms, six counter values and
 ' three error counters, all decimal. With --no-access, socket access is locked and every
-' LoggerRequest is answered with a LoggerNoAccess.
+' LoggerRequest is answered with a LoggerNoAccess. With --split, each structure goes out in two
+' writes, 4 bytes and the rest, 50 ms apart, as a network may deliver it.
 Module LoggerStandIn
 
     ''' <summary>How many data sets one LoggerCheck round searches.</summary>
@@ -14,9 +15,12 @@ Module LoggerStandIn
 
     Private ReadOnly Epoch As New DateTime(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc)
 
+    Private split As Boolean
+
     Sub Main(ByVal args As String())
         Dim memory As List(Of structs.LoggerDataSet) = ReadMemory(args(1))
         Dim noAccess As Boolean = args.Length > 2 AndAlso args(2) = "--no-access"
+        split = args.Contains("--split")
         Dim listener As New TcpListener(IPAddress.Loopback, Integer.Parse(args(0)))
         listener.Start()
         Console.WriteLine("listening on 127.0.0.1:" & args(0) & ", " & memory.Count & " data sets in memory")
@@ -121,7 +125,13 @@ Module LoggerStandIn
 
     Private Sub Send(ByVal stream As NetworkStream, ByVal value As Object, ByVal type As Type)
         Dim bytes As Byte() = ByteConvert.ToBytes(value, type)
-        stream.Write(bytes, 0, bytes.Length)
+        If split Then
+            stream.Write(bytes, 0, 4)
+            Threading.Thread.Sleep(50)
+            stream.Write(bytes, 4, bytes.Length - 4)
+        Else
+            stream.Write(bytes, 0, bytes.Length)
+        End If
     End Sub
 
     ''' <summary>Exactly count bytes off the stream, or Nothing when the program has closed it.</summary>

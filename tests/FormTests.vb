@@ -5,7 +5,9 @@
 <Collection("Form1")>
 Public Class FormTests
 
+    ''' <summary>Shows a new Form1 that throws on control access off its thread, as under a debugger.</summary>
     Private Shared Function ShowForm(Optional ByVal port As Integer = 0) As Form1
+        Control.CheckForIllegalCrossThreadCalls = True
         Dim form As New Form1
         form.Show()
         Application.DoEvents()
@@ -54,23 +56,38 @@ Public Class FormTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub ConnectListsTheDataSetsOfTheRangeInLocalTime()
-        Using standIn As New StandIn(""), form As Form1 = ShowForm(standIn.Port)
-            EnterRange(form)
-            form.bt_connect.PerformClick()
-            WaitFor(Function() form.bt_connect.Enabled)
+    ''' <summary>
+    ''' Also where the culture reads the month first, and where each structure arrives in two
+    ''' pieces.
+    ''' </summary>
+    <Theory>
+    <InlineData("de-DE", "")>
+    <InlineData("en-US", "")>
+    <InlineData("de-DE", "--split")>
+    Public Sub ConnectListsTheDataSetsOfTheRangeInLocalTime(ByVal culture As String, ByVal options As String)
+        Dim formerCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(culture)
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Using standIn As New StandIn(options), form As Form1 = ShowForm(standIn.Port)
+                EnterRange(form)
+                form.bt_connect.PerformClick()
+                WaitFor(Function() form.bt_connect.Enabled)
 
-            Dim received As List(Of String) = Lines(form)
-            Assert.Contains("-> receive LoggerCheck", received)
-            Assert.Contains("<- send LoggerDataRequest", received)
-            Assert.Equal({"Time=15.12.2026 10:00:00", "Time=15.12.2026 11:00:00", "Time=15.12.2026 12:00:00"},
-                         received.Where(Function(line) line.StartsWith("Time=")))
-            Assert.Contains("InputState=F", received)
-            Assert.Contains("CounterValue0= 40", received)
-            Assert.Contains("ErrorCounter0= 1", received)
-            Assert.Equal(3, form.ProgressBar1.Maximum)
-        End Using
+                Dim received As List(Of String) = Lines(form)
+                Assert.Contains("-> receive LoggerCheck", received)
+                Assert.Contains("<- send LoggerDataRequest", received)
+                Assert.Equal({10, 11, 12}.Select(Function(hour) "Time=" & New DateTime(2026, 12, 15, hour, 0, 0).ToString()),
+                             received.Where(Function(line) line.StartsWith("Time=")))
+                Assert.Contains("InputState=F", received)
+                Assert.Contains("CounterValue0= 40", received)
+                Assert.Contains("ErrorCounter0= 1", received)
+                Assert.Equal(3, form.ProgressBar1.Maximum)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = formerCulture
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+        End Try
     End Sub
 
     <Fact>
