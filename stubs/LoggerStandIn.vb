@@ -19,7 +19,7 @@ Module LoggerStandIn
 
     Sub Main(ByVal args As String())
         Dim memory As List(Of structs.LoggerDataSet) = ReadMemory(args(1))
-        Dim noAccess As Boolean = args.Length > 2 AndAlso args(2) = "--no-access"
+        Dim noAccess As Boolean = args.Contains("--no-access")
         split = args.Contains("--split")
         Dim listener As New TcpListener(IPAddress.Loopback, Integer.Parse(args(0)))
         listener.Start()
