@@ -22,7 +22,7 @@ Public Class Form1
             Try
 
                 ' prepare end point with IP and Port
-                Dim IP As IPEndPoint = New IPEndPoint(IPAddress.Parse(ed_IP.Text), Int32.Parse(ed_Port.Text))
+                Dim endPoint As IPEndPoint = New IPEndPoint(IPAddress.Parse(ed_IP.Text), Int32.Parse(ed_Port.Text))
 
                 ' create scoket
                 TCP_Client = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
@@ -31,7 +31,7 @@ Public Class Form1
                 Me.Invoke(New DelegateSub(AddressOf connectdisable))
 
                 ' begin connect the socket
-                TCP_Client.BeginConnect(IP, AddressOf callback_connect, TCP_Client)
+                TCP_Client.BeginConnect(endPoint, AddressOf callback_connect, TCP_Client)
 
 
                 ProgressBar1.Value = 0
@@ -81,15 +81,15 @@ Public Class Form1
 
 
                 LoggerRequest.StartSecs = DateDiff("s", "1.1.70 00:00:00", DateTime.Parse(ed_day0.Text & "." & ed_month0.Text & "." & ed_year0.Text & " " & ed_hour0.Text & ":" & ed_minute0.Text & ":" & ed_second0.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
-                Dim start As New DateTime(CType(ed_year0.Text, Integer), CType(ed_month0.Text, Integer), CType(ed_day0.Text, Integer), CType(ed_hour0.Text, Integer), CType(ed_minute0.Text, Integer), CType(ed_second0.Text, Integer))
-                Dim stop2 As New DateTime(CType(ed_year1.Text, Integer), CType(ed_month1.Text, Integer), CType(ed_day1.Text, Integer), CType(ed_hour1.Text, Integer), CType(ed_minute1.Text, Integer), CType(ed_second1.Text, Integer))
+                Dim startTime As New DateTime(CType(ed_year0.Text, Integer), CType(ed_month0.Text, Integer), CType(ed_day0.Text, Integer), CType(ed_hour0.Text, Integer), CType(ed_minute0.Text, Integer), CType(ed_second0.Text, Integer))
+                Dim stopTime As New DateTime(CType(ed_year1.Text, Integer), CType(ed_month1.Text, Integer), CType(ed_day1.Text, Integer), CType(ed_hour1.Text, Integer), CType(ed_minute1.Text, Integer), CType(ed_second1.Text, Integer))
 
                 ' The entered local time as seconds since baseDate, minus the UTC offset in hours.
                 ' Example: 1.1.1970 03:00:00 with offset 2 gives 10800 - 7200 = 3600. A negative
                 ' result makes the UInt32 conversion throw, which ends in "Error while
                 ' LoggerRequest".
-                LoggerRequest.StartSecs = CType(start.Subtract(baseDate).TotalSeconds - (Int32.Parse(ed_utcoffset.Text) * 3600), UInt32)
-                LoggerRequest.StopSecs = CType(stop2.Subtract(baseDate).TotalSeconds - (Int32.Parse(ed_utcoffset.Text) * 3600), UInt32)
+                LoggerRequest.StartSecs = CType(startTime.Subtract(baseDate).TotalSeconds - (Int32.Parse(ed_utcoffset.Text) * 3600), UInt32)
+                LoggerRequest.StopSecs = CType(stopTime.Subtract(baseDate).TotalSeconds - (Int32.Parse(ed_utcoffset.Text) * 3600), UInt32)
 
 
                 ' This DateDiff value replaces the StopSecs set above and is the one sent.
