@@ -80,7 +80,7 @@ Public Class Form1
                 LoggerRequest.StructLength = 20                                         ' set Struct Length
 
 
-                LoggerRequest.StartSecs = DateDiff("s", "1.1.70 00:00:00", DateTime.Parse(ed_day0.Text & "." & ed_month0.Text & "." & ed_year0.Text & " " & ed_hour0.Text & ":" & ed_minute0.Text & ":" & ed_second0.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
+                LoggerRequest.StartSecs = DateDiff("s", baseDate, DateTime.Parse(ed_day0.Text & "." & ed_month0.Text & "." & ed_year0.Text & " " & ed_hour0.Text & ":" & ed_minute0.Text & ":" & ed_second0.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
                 Dim startTime As New DateTime(CType(ed_year0.Text, Integer), CType(ed_month0.Text, Integer), CType(ed_day0.Text, Integer), CType(ed_hour0.Text, Integer), CType(ed_minute0.Text, Integer), CType(ed_second0.Text, Integer))
                 Dim stopTime As New DateTime(CType(ed_year1.Text, Integer), CType(ed_month1.Text, Integer), CType(ed_day1.Text, Integer), CType(ed_hour1.Text, Integer), CType(ed_minute1.Text, Integer), CType(ed_second1.Text, Integer))
 
@@ -93,7 +93,7 @@ Public Class Form1
 
 
                 ' This DateDiff value replaces the StopSecs set above and is the one sent.
-                LoggerRequest.StopSecs = DateDiff("s", "1.1.70 00:00:00", DateTime.Parse(ed_day1.Text & "." & ed_month1.Text & "." & ed_year1.Text & " " & ed_hour1.Text & ":" & ed_minute1.Text & ":" & ed_second1.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
+                LoggerRequest.StopSecs = DateDiff("s", baseDate, DateTime.Parse(ed_day1.Text & "." & ed_month1.Text & "." & ed_year1.Text & " " & ed_hour1.Text & ":" & ed_minute1.Text & ":" & ed_second1.Text, Globalization.CultureInfo.GetCultureInfo("de-DE"))) - (Val(ed_utcoffset.Text) * 3600)
                 LoggerRequest.StartMSecs = 0                                            ' set start millisecond
                 LoggerRequest.StopMSecs = 0                                             ' set stop  millisecond
 
@@ -139,7 +139,7 @@ Public Class Form1
                     ' receiveBuffer, and the next BeginReceive adds to it.
                     Dim length As Integer = Math.Max(8, BitConverter.ToUInt16(receiveBuffer, 6))
                     While receiveCount >= length
-                        Array.Clear(lastReceive, 0, 512)
+                        Array.Clear(lastReceive, 0, lastReceive.Length)
                         Array.Copy(receiveBuffer, lastReceive, length)
                         receiveCount -= length
                         Array.Copy(receiveBuffer, length, receiveBuffer, 0, receiveCount)
